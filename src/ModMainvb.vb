@@ -12,6 +12,8 @@ Module ModMainvb
 
     Public G_TCP As Boolean = True
 
+    Public Const ZERO As Integer = 0
+
     Public G_DEBUG0 As Integer = 0
     Public G_Debug As Integer = 0
 
