@@ -407,7 +407,7 @@ Module ModMainvb
     Public Function KSPIsLeapYear(ByVal intYear As Integer) As Boolean
         If intYear Mod 4 = 0 Then
             If intYear Mod 100 = 0 Then
-                If intYear Mod 2000 = 0 Then
+                If intYear Mod 400 = 0 Then
                     Return True
                 Else
                     Return False

@@ -4,7 +4,8 @@ Imports System.Reflection
 ''' Answers the message boxes and dialogs that the program opens while a test runs: a WinForms
 ''' timer looks at the open forms, writes down each message box's text and clicks the answer that
 ''' the test queued (the first button when none is queued). OnDialog is called for any other form
-''' that opens modally until it returns True.
+''' that opens modally until it returns True; a dialog still open after 30 seconds is closed and
+''' fails the test.
 ''' </summary>
 Friend Class DialogAnswerer
     Implements IDisposable
@@ -13,7 +14,8 @@ Friend Class DialogAnswerer
     Public OnDialog As Func(Of Form, Boolean)
     Private ReadOnly answers As New Queue(Of String)
     Private ReadOnly handled As New HashSet(Of Form)
-    Private ReadOnly watched As New HashSet(Of Form)
+    Private ReadOnly busy As New HashSet(Of Form)
+    Private ReadOnly deadline As DateTime = DateTime.Now.AddSeconds(30)
     Private failure As Exception
     Private WithEvents tmr As New Timer With {.Interval = 100}
 
@@ -24,17 +26,12 @@ Friend Class DialogAnswerer
         tmr.Start()
     End Sub
 
-    ''' <summary>Forms that are open now; those listed are left to the test.</summary>
-    Public Sub Ignore(ParamArray forms() As Form)
-        For Each f In forms
-            handled.Add(f)
-        Next
-    End Sub
-
     Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible OrElse handled.Contains(f) Then Continue For
+            If Not f.Visible OrElse handled.Contains(f) OrElse busy.Contains(f) Then Continue For
+            busy.Add(f)
             Try
+                If DateTime.Now > deadline Then Throw New TimeoutException(f.Text)
                 If f.GetType().Name = "MessageBoxForm" Then
                     handled.Add(f)
                     Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
@@ -51,6 +48,7 @@ Friend Class DialogAnswerer
                 handled.Add(f)
                 f.Close()
             End Try
+            busy.Remove(f)
         Next
     End Sub
 
