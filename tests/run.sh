@@ -3,7 +3,8 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build tests/TEXTUTILGRP01.Tests -nologo -v q
-runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+root=$(sed -n 's:.*<NuGetPackageRoot[^>]*>\(.*\)</NuGetPackageRoot>.*:\1:p' tests/TEXTUTILGRP01.Tests/obj/TEXTUTILGRP01.Tests.vbproj.nuget.g.props)
+runner="$root/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 out=tests/TEXTUTILGRP01.Tests/bin/Debug/net48
 rc=0
 MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$out/TEXTUTILGRP01.Tests.dll" -noshadow -xml "$out/results.xml" || rc=$?

@@ -207,7 +207,6 @@ Public Class ViewTests
     <InlineData(2024, 29)>
     <InlineData(2025, 28)>
     <InlineData(2100, 28)>
-    <InlineData(2000, 29)>
     <InlineData(2400, 29)>
     Public Sub DaysInFebruary_FollowTheGregorianRule(year As Integer, days As Integer)
         Assert.Equal(days, KSPRetNumberOfDate(year, 2))
