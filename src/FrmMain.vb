@@ -355,39 +355,41 @@ Public Class FrmMain
         'フォルダーの末端ファイル名を取除いたフォルダー作成
         Call DoMakeDIR_withFilename(sTO)
 
-        Dim sr As New StreamReader(sFROM, encSjis)
-        ' Overwrite mode, so an existing target file is replaced. Both reader and writer use
-        ' Shift-JIS, so the text keeps its encoding.
-        Dim sw As New StreamWriter(sTO, WriteFileappend, encSjis)
+        Using sr As New StreamReader(sFROM, encSjis)
+            ' Overwrite mode, so an existing target file is replaced. Both reader and writer use
+            ' Shift-JIS, so the text keeps its encoding.
+            Using sw As New StreamWriter(sTO, WriteFileappend, encSjis)
 
-        While sr.Peek() > -1
+                While sr.Peek() > -1
 
-            icnt += 1
+                    icnt += 1
 
-            'ファイルを1行ずつ読み込む
-            s1Line = sr.ReadLine()
+                    'ファイルを1行ずつ読み込む
+                    s1Line = sr.ReadLine()
 
-            ' The first line is always replaced by the target date header, whatever it held. If
-            ' the source file is empty, the loop never runs and the target is created empty, with
-            ' no header.
-            If icnt = 1 Then
-                s1Line = sHEADER
-            End If
+                    ' The first line is always replaced by the target date header, whatever it held. If
+                    ' the source file is empty, the loop never runs and the target is created empty, with
+                    ' no header.
+                    If icnt = 1 Then
+                        s1Line = sHEADER
+                    End If
 
-            sConv = DoCheckandConv(s1Line, icnt)
+                    sConv = DoCheckandConv(s1Line, icnt)
 
-            ' Empty lines are dropped, so the output can have fewer lines than the source. icnt
-            ' counts lines read and ikeepcnt counts lines written.
-            If sConv <> "" Then
-                ikeepcnt += 1
-                sw.WriteLine(sConv)
-            End If
+                    ' Empty lines are dropped, so the output can have fewer lines than the source. icnt
+                    ' counts lines read and ikeepcnt counts lines written.
+                    If sConv <> "" Then
+                        ikeepcnt += 1
+                        sw.WriteLine(sConv)
+                    End If
 
-        End While
+                End While
 
-        'ファイルを閉じる
-        sr.Close()
-        sw.Close()
+                'ファイルを閉じる
+                sr.Close()
+                sw.Close()
+            End Using
+        End Using
 
 
     End Sub
@@ -881,7 +883,7 @@ Public Class FrmMain
         G_IF_MM = Loc_FROMmonth
         G_IF_CHNO = 1
         '==========================================
-        btnDispData.Enabled = False
+        btnDispDataFROM.Enabled = False
 
         DoDisp1("")
         PareantFullPath = "【" & "指定親フォルダー" & "(" & Loc_FROMParentDIR & ")" & "の表示】"
@@ -889,7 +891,7 @@ Public Class FrmMain
 
         Call subFormSelectDispData()
 
-        btnDispData.Enabled = True
+        btnDispDataFROM.Enabled = True
 
     End Sub
 

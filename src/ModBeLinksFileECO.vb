@@ -1,7 +1,7 @@
 Module ModBeLinksFileECO
     ''' <summary>
-    ''' Upper index of G_BeLinksFileBuf. The buffer is filled from index 1, so it holds at most this
-    ''' many lines and index 0 stays unused.
+    ''' Starting upper index of G_BeLinksFileBuf, which DoReadBeLinksFileECO enlarges for a longer
+    ''' file. The buffer is filled from index 1, and index 0 stays unused.
     ''' </summary>
     Public Const GC_BELINKSFILE_BUFMAX As Integer = 500
     Public Const GC_DMD_NUMDAY As Integer = 31
@@ -98,6 +98,7 @@ Module ModBeLinksFileECO
                     End If
 
                     i = i + 1
+                    If i > UBound(G_BeLinksFileBuf) Then ReDim Preserve G_BeLinksFileBuf(i * 2)
                     G_BeLinksFileBuf(i) = strIn
                     G_BeLinksFileBufCnt = i
                 End If

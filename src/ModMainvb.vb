@@ -92,10 +92,10 @@ Module ModMainvb
 
     ''' <summary>
     ''' Counts names up to the first empty one. For example, names at 1..3 with 4 empty gives 3, and
-    ''' names after a gap are ignored. An empty name 1 gives 0.
+    ''' names after a gap are ignored. An empty name 1 gives 0, and no empty name gives GC_Ch_Max.
     ''' </summary>
     Public Function DoRetCountNumKOKI_ByCHName() As Integer
-        Dim wNumKOKI As Integer = 0
+        Dim wNumKOKI As Integer = GC_Ch_Max
         Dim wCnt As Integer
 
         For wCnt = 1 To GC_Ch_Max
@@ -561,9 +561,9 @@ Module ModMainvb
     End Function
 
     ''' <summary>
-    ''' Cuts at the last "." first, then at the last "\" in the rest, or at ":" when there is no
-    ''' "\". Example: "C:\D\m04d07.TXT" gives path "C:\D", file "m04d07" and ext "TXT". Results
-    ''' carry no trailing separator and no dot, and missing parts come back as "".
+    ''' Cuts at the last "." that follows the last "\", then at the last "\" in the rest, or at
+    ''' ":" when there is no "\". Example: "C:\D\m04d07.TXT" gives path "C:\D", file "m04d07" and ext
+    ''' "TXT". Results carry no trailing separator and no dot, and missing parts come back as "".
     ''' </summary>
     Public Sub KSPDoSplitFileName(ByVal istrFullPath As String, ByRef oPath As String, ByRef oFile As String, ByRef oExt As String)
         Dim lngPoint As Integer
@@ -575,6 +575,7 @@ Module ModMainvb
 
         ' InStrRev and Mid are 1-based, so 0 means not found.
         lngPoint = InStrRev(istrFullPath, ".")
+        If lngPoint < InStrRev(istrFullPath, "\") Then lngPoint = 0
         If lngPoint > 0 Then
             If lngPoint = istrFullPath.Length Then
                 oExt = ""

@@ -11,11 +11,13 @@ Module ModProcess
         Dim objProc As System.Diagnostics.Process
 
         ' Process.Start can return Nothing when no new process is started, for example when a
-        ' document is handed to a program already running.
+        ' document is handed to a program already running. Then there is nothing to wait for.
         objProc = System.Diagnostics.Process.Start(sProcName)
+        If objProc Is Nothing Then Exit Sub
 
         '子プロセスが終了するまで待機する
         objProc.WaitForExit()
+        objProc.Dispose()
 
     End Sub
     ''' <summary>
@@ -28,6 +30,7 @@ Module ModProcess
 
         'sProcNameに指定された実行形式ファイルを別プロセスとして起動する objProc = 子プロセス
         objProc = System.Diagnostics.Process.Start(sProcName)
+        If objProc Is Nothing Then Exit Sub
 
         '子プロセスが終了するまで待機し、終了を待っている間、メインウィンドウがハングする
         objProc.WaitForExit(intMSecWait)
@@ -36,6 +39,7 @@ Module ModProcess
         Else
             '終了していなかった
         End If
+        objProc.Dispose()
 
     End Sub
     Public Sub DoExecProc2WithArg(ByVal sProcName As String, _
@@ -56,6 +60,7 @@ Module ModProcess
 
             'objProc =  子プロセス　(プロセスの起動)
             objProc = System.Diagnostics.Process.Start(objPsi)
+            If objProc Is Nothing Then Exit Sub
 
             '子プロセスが終了するまで待機する (子プロセスの終了を待つ 終了を待っている間、メインウィンドウがハングする)
             objProc.WaitForExit(intMSecWait)
@@ -64,6 +69,7 @@ Module ModProcess
             Else
                 '終了していなかった
             End If
+            objProc.Dispose()
 
         Catch ex As Exception
 
@@ -91,6 +97,7 @@ Module ModProcess
 
         'objProc =  子プロセス
         objProc = System.Diagnostics.Process.Start(objPsi)
+        If objProc IsNot Nothing Then objProc.Dispose()
 
     End Sub
     ''' <summary>
@@ -187,6 +194,7 @@ Module ModProcess
 
         'プロセスの開始
         Dim objRet As Boolean = objProc.Start()
+        objProc.Dispose()
 
     End Sub
 

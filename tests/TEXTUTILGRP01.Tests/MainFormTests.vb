@@ -79,6 +79,17 @@ Public Class MainFormTests
         Assert.True(File.Exists(DoMakeFullPath(dst, 2023, 1, 2, 1)))
     End Sub
 
+    <Fact>
+    Public Sub CopyStart_CountsAllNinetyNineNamedChannels()
+        Dim src = NewTempDir(), dst = NewTempDir()
+        File.WriteAllLines(Path.Combine(src, "Eco.ini"), {"[Ch]"}.Concat(Enumerable.Range(1, 99).Select(Function(n) "Name" & n.ToString("00") & "=C" & n)))
+        WriteDayFile(src, 2025, 5, 1, 1, "25/05/01", "x")
+        Using frm = NewMain(src, dst, numMonth:="1"), answers As New DialogAnswerer("Cancel")
+            RunCopyStart(frm)
+        End Using
+        Assert.Equal(99, G_NumKOKI)
+    End Sub
+
     <Theory>
     <InlineData("txtFROMParentDir", " ", "正しいベースディレクトリーを指定してください。")>
     <InlineData("txtTOyear", "1999", "正しい「年」を指定してください。")>
