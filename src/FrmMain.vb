@@ -367,17 +367,17 @@ Public Class FrmMain
                     'ファイルを1行ずつ読み込む
                     s1Line = sr.ReadLine()
 
-                    ' The first line is always replaced by the target date header, whatever it held. If
-                    ' the source file is empty, the loop never runs and the target is created empty, with
-                    ' no header.
+                    ' The first line is always replaced by the target date header, whatever it
+                    ' held. If the source file is empty, the loop never runs and the target is
+                    ' created empty, with no header.
                     If icnt = 1 Then
                         s1Line = sHEADER
                     End If
 
                     sConv = DoCheckandConv(s1Line, icnt)
 
-                    ' Empty lines are dropped, so the output can have fewer lines than the source. icnt
-                    ' counts lines read and ikeepcnt counts lines written.
+                    ' Empty lines are dropped, so the output can have fewer lines than the source.
+                    ' icnt counts lines read and ikeepcnt counts lines written.
                     If sConv <> "" Then
                         ikeepcnt += 1
                         sw.WriteLine(sConv)
