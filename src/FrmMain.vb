@@ -36,7 +36,7 @@ Public Class FrmMain
     Private Sub DoDispResult()
         Dim i As Integer
         Dim intYEAR As Integer
-        Dim intMaxCH As Integer
+        Dim intNumYear As Integer
         Dim intCNT As Integer
         Dim j As Integer
         Dim Loc_msg_yyyy As String
@@ -45,14 +45,13 @@ Public Class FrmMain
         Loc_AllCNT = 0
         DoDisp1("")
 
-        ' intMaxCH here holds the number of year rows used, not a channel count. It is capped at
-        ' C_MAX_YEAR to stay inside the array.
-        intMaxCH = Loc_YearPNT
-        If intMaxCH > C_MAX_YEAR Then
-            intMaxCH = C_MAX_YEAR
+        ' The number of year rows used is capped at C_MAX_YEAR to stay inside the array.
+        intNumYear = Loc_YearPNT
+        If intNumYear > C_MAX_YEAR Then
+            intNumYear = C_MAX_YEAR
         End If
 
-        For j = 1 To intMaxCH
+        For j = 1 To intNumYear
             intYEAR = Loc_NumFileEachCH(j, 0)
             ' 年表示
             Loc_msg_yyyy = intYEAR.ToString("0000") & ":"
@@ -200,15 +199,15 @@ Public Class FrmMain
     ''' data and the lowest channel with a file in that month. Returns 0 if any file was found and
     ''' -1 otherwise.
     ''' </summary>
-    Private Function DoCheckEistData(ByVal sParentDir As String, ByRef intiYear As Integer, ByRef intiMonth As Integer, ByRef intiCHNO As Integer) As Integer
+    Private Function DoCheckExistData(ByVal sParentDir As String, ByRef intiYear As Integer, ByRef intiMonth As Integer, ByRef intiCHNO As Integer) As Integer
         Dim intiRet As Integer = -1
         Dim yyyy As Integer
         Dim MM As Integer
         Dim chi As Integer
         Dim KansiAll As Integer = 0
         Dim iYearFullPath As String
-        Dim mmi As Integer
-        Dim WillTodate As Integer
+        Dim dd As Integer
+        Dim intThisYear As Integer
         Dim iCHFullPath As String
         Dim iFullPath As String
         Dim iFileExist As Boolean
@@ -219,17 +218,17 @@ Public Class FrmMain
         intiMonth = -1
         intiCHNO = -1
 
-        WillTodate = Today.Year
+        intThisYear = Today.Year
 
         ' Today.Yearより10年前(Eco.iniの最大年数は10年)
-        Dim iStartFirstYear As Integer = WillTodate - C_MAX_YEAR
+        Dim iStartFirstYear As Integer = intThisYear - C_MAX_YEAR
         ' The 2000 floor matches the smallest year accepted on screen.
         If iStartFirstYear < 2000 Then
             iStartFirstYear = 2000
         End If
 
         ' 逆並びでチェック（未来年が優先）
-        For yyyy = WillTodate To iStartFirstYear Step -1
+        For yyyy = intThisYear To iStartFirstYear Step -1
             lblProcess.Text = yyyy.ToString("0000")
 
             ' 年フォルダー（xxxx）
@@ -254,9 +253,9 @@ Public Class FrmMain
                         Continue For
                     End If
 
-                    For mmi = 1 To 31
+                    For dd = 1 To 31
                         ' フルパス作成（yyyy/MM/dd/ch.****）
-                        iFullPath = ModMainvb.DoMakeFullPath(sParentDir, yyyy, MM, mmi, chi)
+                        iFullPath = ModMainvb.DoMakeFullPath(sParentDir, yyyy, MM, dd, chi)
                         ' 実際ファイルの有無
                         iFileExist = ModMainvb.DoCheckExistFile(iFullPath)
 
@@ -282,7 +281,7 @@ Public Class FrmMain
                             Exit For
                         End If
 
-                    Next mmi
+                    Next dd
                     If iFileExist Then
                         Exit For
                     End If
@@ -306,8 +305,8 @@ Public Class FrmMain
         Dim Loc_Ret As Integer
         Dim sTO As String
         Dim sFROM As String
-        Dim intToYYYY As Integer    ' sTO以下の実際のyy
-        Dim sTORemainDir As String
+        Dim intToYY As Integer    ' sTO以下の実際のyy
+        Dim sTOHeader As String
 
         Loc_Ret = 0
 
@@ -323,11 +322,11 @@ Public Class FrmMain
         ' The header year is written as two digits by subtracting 2000. Example: target 2023,
         ' month 1, day 5 gives the header "23/01/05". Years below 2000 are rejected on screen, so
         ' the value is never negative.
-        intToYYYY = intTOYear - 2000
+        intToYY = intTOYear - 2000
 
-        sTORemainDir = intToYYYY.ToString("00") & "/" & intTOMonth.ToString("00") & "/" & intDay.ToString("00")
+        sTOHeader = intToYY.ToString("00") & "/" & intTOMonth.ToString("00") & "/" & intDay.ToString("00")
 
-        Call DoTextProc(sTO, sFROM, sTORemainDir)
+        Call DoTextProc(sTO, sFROM, sTOHeader)
 
         Return Loc_Ret
 
@@ -757,7 +756,7 @@ Public Class FrmMain
     End Sub
     Private Sub btnCheckFROM_Click(sender As Object, e As EventArgs) Handles btnCheckFROM.Click
         Dim iRET As Integer
-        Dim PareantFullPath As String
+        Dim sParentDirMsg As String
         Dim bConfirm As Boolean
 
         ' 有効チェック
@@ -778,8 +777,8 @@ Public Class FrmMain
         '==========================================
         DoDisp1("")
 
-        PareantFullPath = "指定親フォルダー" & "(" & Loc_FROMParentDIR & ")" & "をスキャンし、データの有無をチェックしますか？"
-        DoDisp1(PareantFullPath)
+        sParentDirMsg = "指定親フォルダー" & "(" & Loc_FROMParentDIR & ")" & "をスキャンし、データの有無をチェックしますか？"
+        DoDisp1(sParentDirMsg)
 
         bConfirm = False
         Call DoCheckData(Loc_FROMParentDIR, bConfirm)
@@ -788,7 +787,7 @@ Public Class FrmMain
 
     Private Sub btnCheckTO_Click(sender As Object, e As EventArgs) Handles btnCheckTO.Click
         Dim iRET As Integer
-        Dim PareantFullPath As String
+        Dim sParentDirMsg As String
         Dim bConfirm As Boolean
 
         ' 有効チェック
@@ -807,8 +806,8 @@ Public Class FrmMain
         '==========================================
 
         DoDisp1("")
-        PareantFullPath = "指定親フォルダー" & "(" & Loc_TOParentDIR & ")" & "をスキャンし、データの有無をチェック"
-        DoDisp1(PareantFullPath)
+        sParentDirMsg = "指定親フォルダー" & "(" & Loc_TOParentDIR & ")" & "をスキャンし、データの有無をチェック"
+        DoDisp1(sParentDirMsg)
 
         bConfirm = False
         Call DoCheckData(Loc_TOParentDIR, bConfirm)
@@ -816,7 +815,7 @@ Public Class FrmMain
     End Sub
     Private Sub DoCheckData(ByVal sParentDir As String, ByVal bConfirm As Boolean)
         Dim iRET As Integer
-        Dim PareantFullPath As String
+        Dim sParentDirMsg As String
         Dim sMsg As String
         ' Defaults to Yes, so without bConfirm the scan runs with no prompt.
         Dim ans As MsgBoxResult = MsgBoxResult.Yes
@@ -825,8 +824,8 @@ Public Class FrmMain
         Dim iCHNO As Integer
 
         If bConfirm = True Then
-            PareantFullPath = "指定親フォルダー" & "(" & sParentDir & ")" & "をスキャンし、データの有無をチェックしますか？"
-            ans = MsgBox(PareantFullPath, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Me.Text)
+            sParentDirMsg = "指定親フォルダー" & "(" & sParentDir & ")" & "をスキャンし、データの有無をチェックしますか？"
+            ans = MsgBox(sParentDirMsg, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Me.Text)
         End If
 
 
@@ -837,7 +836,7 @@ Public Class FrmMain
             iMonth = 0
             iCHNO = 0
 
-            iRET = DoCheckEistData(sParentDir, iYear, iMonth, iCHNO)    '最終年月内に1件以上存在すればOK
+            iRET = DoCheckExistData(sParentDir, iYear, iMonth, iCHNO)    '最終年月内に1件以上存在すればOK
 
             sMsg = "親フォルダー[" & sParentDir & "] " & vbCrLf
             If iRET = 0 Then
@@ -856,7 +855,7 @@ Public Class FrmMain
 
     Private Sub btnDispDataFROM_Click(sender As Object, e As EventArgs) Handles btnDispDataFROM.Click
         Dim iRET As Integer
-        Dim PareantFullPath As String
+        Dim sParentDirMsg As String
         Dim bConfirm As Boolean
 
         ' 有効チェック
@@ -886,8 +885,8 @@ Public Class FrmMain
         btnDispDataFROM.Enabled = False
 
         DoDisp1("")
-        PareantFullPath = "【" & "指定親フォルダー" & "(" & Loc_FROMParentDIR & ")" & "の表示】"
-        DoDisp1(PareantFullPath)
+        sParentDirMsg = "【" & "指定親フォルダー" & "(" & Loc_FROMParentDIR & ")" & "の表示】"
+        DoDisp1(sParentDirMsg)
 
         Call subFormSelectDispData()
 
@@ -897,7 +896,7 @@ Public Class FrmMain
 
     Private Sub btnDispData_Click(sender As Object, e As EventArgs) Handles btnDispData.Click
         Dim iRET As Integer
-        Dim PareantFullPath As String
+        Dim sParentDirMsg As String
         Dim bConfirm As Boolean
 
 
@@ -931,8 +930,8 @@ Public Class FrmMain
         btnDispData.Enabled = False
 
         DoDisp1("")
-        PareantFullPath = "【" & "指定親フォルダー" & "(" & Loc_TOParentDIR & ")" & "の表示】"
-        DoDisp1(PareantFullPath)
+        sParentDirMsg = "【" & "指定親フォルダー" & "(" & Loc_TOParentDIR & ")" & "の表示】"
+        DoDisp1(sParentDirMsg)
 
         Call subFormSelectDispData()
 
