@@ -34,8 +34,8 @@ Public Class FrmCalenderSelect
     ''' <summary>
     ''' Indexes run from 0 to 37 but only 1 to 37 are used, matching the button slots.
     ''' </summary>
-    Private Loc_Calendar(37) As Integer
-    Private Loc_DataFileFlg(37) As Integer
+    Private Loc_Calendar(C_BUTTON_ONOFF_CNT) As Integer
+    Private Loc_DataFileFlg(C_BUTTON_ONOFF_CNT) As Integer
 
     ''' <summary>
     ''' This value is also the cmbDataCheck index: 0 means no check, 1 a check, 2 a detailed check.

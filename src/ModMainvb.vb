@@ -214,7 +214,7 @@ Module ModMainvb
     ''' copy reach the caller.
     ''' </summary>
     Public Function DoFileCopy(sDST As String, sSRC As String) As Integer
-        Dim FileCopy As Boolean
+        Dim bOverwrite As Boolean
         Dim wRetCode As Integer = 0
         Dim wDIR As String
 
@@ -224,12 +224,12 @@ Module ModMainvb
                 wDIR)
         End If
 
-        FileCopy = True
+        bOverwrite = True
 
         '上書きコピーする
         If System.IO.File.Exists(sSRC) Then
             ' True lets an existing destination file be overwritten.
-            System.IO.File.Copy(sSRC, sDST, FileCopy)
+            System.IO.File.Copy(sSRC, sDST, bOverwrite)
         End If
 
         Return wRetCode
